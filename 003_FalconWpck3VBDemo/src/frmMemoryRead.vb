@@ -1,0 +1,50 @@
+Option Strict Off
+Option Explicit On
+Partial Friend Class frmMemoryRead
+
+	''' <summary>
+	''' Hide rather than Close keeps the form and its text boxes readable after return; the caller
+	''' tells the outcome from Tag.
+	''' </summary>
+	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
+		Me.Tag = "Cancel"
+		Me.Hide()
+	End Sub
+
+	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
+        ' Any runtime error jumps to L0, which shows the error number in hex and leaves the dialog
+        ' open.
+        On Error GoTo L0
+        Dim val_Renamed As Integer
+        Dim dummyStr As String 'Local variable used to pass a string
+
+        dummyStr = Me.MemoryAddress.Text
+
+        val_Renamed = GetVal(dummyStr)
+        If val_Renamed < 0 Or val_Renamed > 65535 Then
+            'UPGRADE_WARNING: MsgBox has a new behavior.
+            MsgBox("Please enter an address between 0..65535")
+            Exit Sub
+        End If
+
+        'UPGRADE_WARNING: Couldn't resolve default property of object MACount.Text.
+        Me.MACount.Text = CStr(Val(Me.MACount.Text))
+        'UPGRADE_WARNING: Couldn't resolve default property of object MACount.Text.
+        If CDbl(Me.MACount.Text) <= 0 Or CDbl(Me.MACount.Text) > 2000 Then
+            'UPGRADE_WARNING: MsgBox has a new behavior.
+            MsgBox("Please enter a count between 1..2000")
+            Exit Sub
+        End If
+
+        ' Reached only with an address in 0..65535 and a count in 1..2000; the count box was
+        ' rewritten through Val, so "12abc" now reads 12.
+        Me.Tag = "Ok"
+        Me.Hide()
+        Exit Sub
+L0:
+        'UPGRADE_WARNING: MsgBox has a new behavior.
+        'UPGRADE_WARNING: Couldn't resolve default property of object Err.Number.
+        MsgBox(Err.Description & " (returned 0x" & Hex(CInt(Str(Err.Number))) & ")!")
+
+    End Sub
+End Class
