@@ -175,7 +175,6 @@ namespace WindowsApplication2
 			// 
 			this.BtOK.BackColor = System.Drawing.SystemColors.Control;
 			this.BtOK.Cursor = System.Windows.Forms.Cursors.Default;
-			this.BtOK.DialogResult = System.Windows.Forms.DialogResult.OK;
 			this.BtOK.ForeColor = System.Drawing.SystemColors.ControlText;
 			this.BtOK.Location = new System.Drawing.Point(280, 8);
 			this.BtOK.Name = "BtOK";
@@ -333,8 +332,8 @@ namespace WindowsApplication2
 		
 		private void BtOK_Click(object sender, System.EventArgs e)
 		{
-			// The OK button has already set the result. Resetting it keeps the dialog open when a
-			// check fails.
+			// OK has no DialogResult of its own, so the dialog closes only when the last line sets
+			// OK. Every failed check returns first.
 			this.DialogResult = DialogResult.None;
 			try
 			{
