@@ -443,6 +443,54 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Shows the text in the status bar's first panel.
+    ''' </summary>
+    Private Sub SetsbStatus(ByRef strText As String)
+        sbStatusBar.Panels(1).Text = strText
+    End Sub
+
+    ''' <summary>
+    ''' True enables the group data items that need an open connection, and GrpStop, and disables
+    ''' Open and GrpGo; False the reverse.
+    ''' </summary>
+    Private Sub SetGrp(ByVal bOpen As Boolean)
+        mnuGroupDataOpen.Enabled = Not bOpen
+        mnuGroupDataClose.Enabled = bOpen
+        mnuGroupDataRead.Enabled = bOpen
+        mnuGroupDataReadSynchron.Enabled = bOpen
+        mnuGroupDataWrite.Enabled = bOpen
+        tbToolBar.Buttons("GrpGo").Enabled = Not bOpen
+        tbToolBar.Buttons("GrpStop").Enabled = bOpen
+    End Sub
+
+    ''' <summary>
+    ''' As SetGrp, for memory access and its MemGo and MemStop buttons.
+    ''' </summary>
+    Private Sub SetMem(ByVal bOpen As Boolean)
+        mnuMemoryAccessOpen.Enabled = Not bOpen
+        mnuMemoryAccessClose.Enabled = bOpen
+        mnuMemoryAccessRead.Enabled = bOpen
+        mnuMemoryAccessWrite.Enabled = bOpen
+        tbToolBar.Buttons("MemGo").Enabled = Not bOpen
+        tbToolBar.Buttons("MemStop").Enabled = bOpen
+    End Sub
+
+    ''' <summary>
+    ''' As SetGrp, for property access, its function property items and its PropGo and PropStop
+    ''' buttons.
+    ''' </summary>
+    Private Sub SetProp(ByVal bOpen As Boolean)
+        mnuPropertyAccessOpen.Enabled = Not bOpen
+        mnuPropertyAccessClose.Enabled = bOpen
+        mnuPropertyAccessRead.Enabled = bOpen
+        mnuPropertyAccessWrite.Enabled = bOpen
+        mnuPropertyAccessInvokeFunctionProp.Enabled = bOpen
+        mnuPropertyAccessReadFunctionState.Enabled = bOpen
+        tbToolBar.Buttons("PropGo").Enabled = Not bOpen
+        tbToolBar.Buttons("PropStop").Enabled = bOpen
+    End Sub
+
+    ''' <summary>
     ''' The text is logged before the modal box so it stays in the log after dismissal. The status
     ''' reads error only while the box is open.
     ''' </summary>
