@@ -1,6 +1,6 @@
 // Stand-in for EIBA.Interop.Falcon, the interop of the Falcon driver, and for the KNX/EIB bus
 // behind it. Neither is to be had here: this is a small bus simulated in memory, its devices read
-// from bus.txt beside this assembly (or the file that FALCON_BUS_FILE names). It holds only the
+// from bus.txt beside the program (or the file that FALCON_BUS_FILE names). It holds only the
 // members that FalconWpck3VBDemo calls.
 using System;
 using System.Collections.Generic;
@@ -56,7 +56,7 @@ namespace EIBA.Interop.Falcon
 		static Bus()
 		{
 			string file = Environment.GetEnvironmentVariable("FALCON_BUS_FILE")
-				?? Path.Combine(Path.GetDirectoryName(typeof(Bus).Assembly.Location), "bus.txt");
+				?? Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bus.txt");
 			foreach (string line in File.ReadAllLines(file))
 			{
 				string[] fields = line.Split(new[] { ' ', '\t' }, StringSplitOptions.RemoveEmptyEntries);

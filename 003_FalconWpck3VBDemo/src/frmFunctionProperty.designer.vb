@@ -64,7 +64,6 @@ Partial Class frmFunctionProperty
         'ButtonOK
         '
         Me.ButtonOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOK.Location = New System.Drawing.Point(296, 8)
         Me.ButtonOK.Name = "ButtonOK"
         Me.ButtonOK.TabIndex = 3

@@ -77,8 +77,8 @@ Public Class frmFunctionProperty
 
     Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
 
-        ' ButtonOK carries DialogResult OK, which would close the form on click; resetting to None
-        ' keeps it open until every check passes.
+        ' ButtonOK has no DialogResult of its own, so the form closes only when every check has
+        ' passed and the end sets OK.
         Me.DialogResult = DialogResult.None
 
         ' Check ObjectID.

@@ -47,6 +47,10 @@ Partial Class frmGroupdataRead
 		Me.cboPriority.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
 		Me.cboPriority.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.cboPriority.Items.AddRange(New Object(){"Low", "High", "Alarm", "System"})
+		Microsoft.VisualBasic.Compatibility.VB6.Support.SetItemData(Me.cboPriority, 0, 3)
+		Microsoft.VisualBasic.Compatibility.VB6.Support.SetItemData(Me.cboPriority, 1, 1)
+		Microsoft.VisualBasic.Compatibility.VB6.Support.SetItemData(Me.cboPriority, 2, 2)
+		Microsoft.VisualBasic.Compatibility.VB6.Support.SetItemData(Me.cboPriority, 3, 0)
 		Me.cboPriority.Location = New System.Drawing.Point(96, 80)
 		Me.cboPriority.Name = "cboPriority"
 		Me.cboPriority.RightToLeft = System.Windows.Forms.RightToLeft.No

@@ -1398,11 +1398,9 @@ L1:
             For ctr = 0 To UBound(DataArray)
                 complVal = DataArray(ctr)
 
-                ' And binds tighter than Or, so this reads as (not Array And not Short) Or
-                ' UBound(complVal) <> 1. Or does not short-circuit, so UBound is evaluated for
-                ' every element, and an element that is not an array raises an error that lands in
-                ' L1.
-                If VarType(complVal) <> VariantType.Array And VarType(complVal) <> VariantType.Short Or UBound(complVal) <> 1 Then
+                ' Only a Short array (VarType Array + Short) of two elements is a pair. OrElse
+                ' skips UBound for anything else.
+                If VarType(complVal) <> (VariantType.Array Or VariantType.Short) OrElse UBound(complVal) <> 1 Then
                     strMsg = strMsg + "none"
                 Else
                     indiAddr = -1
@@ -1429,7 +1427,7 @@ L0:
         ShowError(Err.Description + " (returned 0x" + Hex(Err.Number) + ")!")
         Exit Sub
 L1:
-        ShowError(IDS_PHYSICAL_ADDRESS_READ_FAILED + " (returned 0x" + Hex(Err.Number) + ")!")
+        ShowError(IDS_DOMAIN_ADDRESS_READ_FAILED + " (returned 0x" + Hex(Err.Number) + ")!")
     End Sub
 
     Public Sub mnuNetworkManagementDomainAddressWrite_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNetworkManagementDomainAddressWrite.Popup
