@@ -49,14 +49,14 @@ Partial Friend Class frmDeviceAddress
 
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
-		' Hiding instead of closing keeps this instance, its entered text and Tag readable by the
-		' caller.
+		' Closing a dialog shown modally keeps this instance, its entered text and Tag readable by
+		' the caller; hiding it would leave the caller's window disabled under Mono.
 		Me.Tag = "Cancel"
-		Me.Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
 		Me.Tag = "Ok"
-		Me.Hide()
+		Me.Close()
 	End Sub
 End Class

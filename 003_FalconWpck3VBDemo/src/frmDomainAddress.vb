@@ -42,14 +42,14 @@ Partial Friend Class frmDomainAddress
 	End Property
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
-		' Tag tells the caller which button closed the dialog; Hide keeps the typed address
-		' available.
+		' Tag tells the caller which button closed the dialog; a modal dialog closed is not
+		' disposed, so the typed address stays available.
 		Me.Tag = "Cancel"
-		Me.Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
 		Me.Tag = "Ok"
-		Me.Hide()
+		Me.Close()
 	End Sub
 End Class

@@ -41,8 +41,8 @@ Friend Class frmGroupdataRead
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
 		Me.Tag = "Cancel"
-		' Hiding keeps the form alive so the caller can still read Tag and nPrio.
-		Me.Hide()
+		' A modal dialog closed stays alive, so the caller can still read Tag and nPrio.
+		Me.Close()
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
@@ -69,7 +69,7 @@ Friend Class frmGroupdataRead
 			If Not bFound Then
 				MsgBox("Please enter 'Low', 'High', 'Alarm' or 'System' as priority.")
 			Else
-				Me.Hide()
+				Me.Close()
 			End If
 		End If
 		Exit Sub

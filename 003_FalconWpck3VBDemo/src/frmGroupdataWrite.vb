@@ -4,9 +4,9 @@ Partial Friend Class frmGroupdataWrite
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
 		Me.Tag = "Cancel"
-		' Hiding instead of closing leaves the form undisposed, so DefInstance keeps returning
-		' this instance with its entries.
-		Me.Hide()
+		' Closing a dialog shown modally leaves the form undisposed, so DefInstance keeps
+		' returning this instance with its entries.
+		Me.Close()
 	End Sub
 	
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
@@ -52,7 +52,7 @@ Partial Friend Class frmGroupdataWrite
 			
 			' Check if we found a valid enumarator.
 			If bFound Then
-				Me.Hide()
+				Me.Close()
 			Else
 				MsgBox("Please enter 'Low', 'High', 'Alarm' or 'System' as priority.")
 			End If

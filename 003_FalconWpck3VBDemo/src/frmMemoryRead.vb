@@ -3,12 +3,12 @@ Option Explicit On
 Partial Friend Class frmMemoryRead
 
 	''' <summary>
-	''' Hide rather than Close keeps the form and its text boxes readable after return; the caller
+	''' A modal dialog closed keeps the form and its text boxes readable after return; the caller
 	''' tells the outcome from Tag.
 	''' </summary>
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
 		Me.Tag = "Cancel"
-		Me.Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
@@ -39,7 +39,7 @@ Partial Friend Class frmMemoryRead
         ' Reached only with an address in 0..65535 and a count in 1..2000; the count box was
         ' rewritten through Val, so "12abc" now reads 12.
         Me.Tag = "Ok"
-        Me.Hide()
+        Me.Close()
         Exit Sub
 L0:
         'UPGRADE_WARNING: MsgBox has a new behavior.

@@ -4,7 +4,7 @@ Partial Friend Class frmMemoryWrite
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
 		Me.Tag = "Cancel"
-		Me.Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
@@ -58,7 +58,7 @@ Partial Friend Class frmMemoryWrite
 
         ' Replaces the address string stored in Tag above, so the caller sees only "Ok".
         Me.Tag = "Ok"
-        Me.Hide()
+        Me.Close()
         Exit Sub
 L0:
 	End Sub

@@ -42,15 +42,15 @@ Friend Class frmPropertyRead
 #End Region
 	
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
-        ' The caller reads Tag to tell cancel from confirm; hiding instead of closing keeps the
+        ' The caller reads Tag to tell cancel from confirm; a modal dialog closed keeps the
         ' fields readable afterwards.
         Me.Tag = "Cancel"
-        Me.Hide()
+        Me.Close()
 	End Sub
 	
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
         Me.Tag = "Ok"
-        Me.Hide()
+        Me.Close()
 	End Sub
 	
 	Private Sub frmPropertyRead_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

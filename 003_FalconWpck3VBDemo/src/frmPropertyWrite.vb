@@ -44,17 +44,17 @@ Partial Friend Class frmPropertyWrite
 
 	Private Sub BtCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtCancel.Click
 
-		' Hide, not Close, keeps the fields readable; callers compare Tag to exactly "Cancel" or
-		' "Ok".
+		' A modal dialog closed keeps the fields readable; callers compare Tag to exactly "Cancel"
+		' or "Ok".
 		Me.Tag = "Cancel"
-		Me.Hide()
+		Me.Close()
 
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
 
 		Me.Tag = "Ok"
-		Me.Hide()
+		Me.Close()
 
 	End Sub
 

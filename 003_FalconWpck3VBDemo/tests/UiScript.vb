@@ -101,12 +101,16 @@ Friend Class UiScript
     End Sub
 
     ''' <summary>
-    ''' Shows the main form as Module1 creates it, once, and returns the log text that action adds.
+    ''' Shows the main form as Module1 creates it, once, and returns the log text that action adds;
+    ''' the main form must be usable again afterwards.
     ''' </summary>
     Public Shared Function LogOf(ByVal action As Action) As String
         If Not fMainForm.Visible Then fMainForm.Show()
         Dim before As Integer = fMainForm.OutText.Text.Length
         action()
+        Dim usable As Boolean = fMainForm.Enabled
+        fMainForm.Enabled = True
+        Assert.True(usable, "The main window was left disabled")
         Return fMainForm.OutText.Text.Substring(before)
     End Function
 End Class
