@@ -16,6 +16,13 @@ Public Class BusJobTests
                                                       End Sub)
     End Function
 
+    Private Shared Function DomainAddress(ByVal address As String, Optional ByVal script As UiScript = Nothing) As UiScript
+        Return If(script, New UiScript()).On(Of frmDomainAddress)(Sub(f)
+                                                                      f.DomainAddress.Text = address
+                                                                      f.BtOK.PerformClick()
+                                                                  End Sub)
+    End Function
+
     Private Shared Function WriteGroupData(ByVal address As String, ByVal priority As String, ByVal data As String, Optional ByVal lessThan7Bits As Boolean = False) As UiScript
         Return New UiScript().On(Of frmGroupdataWrite)(Sub(f)
                                                            f.LessThan7Bits.Checked = lessThan7Bits
@@ -160,26 +167,12 @@ Public Class BusJobTests
 
     <Fact>
     Public Sub NetworkManagementScansReadsAndWritesDomainAddresses()
-        Dim domain As Func(Of String, UiScript) = Function(text) New UiScript().On(Of frmDomainAddress)(Sub(f)
-                                                                                                            f.DomainAddress.Text = text
-                                                                                                            f.BtOK.PerformClick()
-                                                                                                        End Sub)
-        Assert.Equal("Domain address '0x0002' is used" & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressScan, domain("2")))
-        Assert.Equal("Domain address '0x0099' is not used" & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressScan, domain("0x99")))
+        Assert.Equal("Domain address '0x0002' is used" & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressScan, DomainAddress("2")))
+        Assert.Equal("Domain address '0x0099' is not used" & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressScan, DomainAddress("0x99")))
         Assert.Equal("DomainAddressRead" & vbCrLf & "Individual address = 0x1105, Domain address = 0x0002" & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressRead))
-        Dim script As UiScript = DeviceAddress("4357")
-        script.On(Of frmDomainAddress)(Sub(f)
-                                           f.DomainAddress.Text = "7"
-                                           f.BtOK.PerformClick()
-                                       End Sub)
-        Assert.Equal("DomainAddressWrite with physical address 4357 and domain address 0x07 done." & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressWrite, script))
+        Assert.Equal("DomainAddressWrite with physical address 4357 and domain address 0x07 done." & vbCrLf, Use(fMainForm.mnuNetworkManagementDomainAddressWrite, DomainAddress("7", DeviceAddress("4357"))))
         Dim log As String = Use(fMainForm.mnuNetworkManagementDomainAddressRead)
-        script = DeviceAddress("4357")
-        script.On(Of frmDomainAddress)(Sub(f)
-                                           f.DomainAddress.Text = "2"
-                                           f.BtOK.PerformClick()
-                                       End Sub)
-        Use(fMainForm.mnuNetworkManagementDomainAddressWrite, script)
+        Use(fMainForm.mnuNetworkManagementDomainAddressWrite, DomainAddress("2", DeviceAddress("4357")))
         Assert.Equal("DomainAddressRead" & vbCrLf & "Individual address = 0x1105, Domain address = 0x0007" & vbCrLf, log)
     End Sub
 End Class
