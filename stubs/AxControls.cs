@@ -101,8 +101,8 @@ namespace AxComctlLib
 	}
 
 	/// <summary>
-	/// Its panels are counted from 1, as Panels(1). Its state names the panels' texts, separated by
-	/// ';'; with none, there is one empty panel.
+	/// Its panels are counted from 1, as Panels(1). The program's state for it names no panels, so
+	/// it keeps the one empty panel it starts with.
 	/// </summary>
 	public class AxStatusBar : StatusBar, ISupportInitialize
 	{
@@ -114,16 +114,7 @@ namespace AxComctlLib
 
 		public new PanelCollection Panels { get { return new PanelCollection(base.Panels); } }
 
-		public AxHost.State OcxState
-		{
-			set
-			{
-				if (value == null) return;
-				base.Panels.Clear();
-				foreach (string text in ((ControlState)value).Text.Split(';'))
-					base.Panels.Add(new StatusBarPanel { Text = text, AutoSize = StatusBarPanelAutoSize.Spring });
-			}
-		}
+		public AxHost.State OcxState { set { } }
 
 		public class PanelCollection
 		{
