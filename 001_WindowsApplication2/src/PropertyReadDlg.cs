@@ -372,7 +372,7 @@ namespace WindowsApplication2
 				// Restores the prior count so a rejected value never stays in Elements.
 				int iOldElements = _elements;
 				_elements = Convert.ToInt32(textboxElements.Text, 10);
-				if (_elements < 0 || _elements > 2000)
+				if (_elements < 1 || _elements > 2000)
 				{
 					_elements = iOldElements;
 					throw new ArgumentException();

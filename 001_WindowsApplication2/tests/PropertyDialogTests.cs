@@ -57,7 +57,7 @@ namespace WindowsApplication2.Tests
 		[Fact]
 		public void WriteDialogRejectsBadDataDigit()
 		{
-			var dlg = new PropertyWriteDlg { Data = "0x01" };
+			var dlg = new PropertyWriteDlg { Elements = 1, Data = "0x01" };
 			var boxes = DialogDriver.Run(dlg, () => { dlg.textboxData.Text = "0x1G"; dlg.BtOK.PerformClick(); });
 			Assert.Equal(new[] { "Data must be in the format 0x00 0x01..." }, boxes);
 			Assert.NotEqual(DialogResult.OK, dlg.DialogResult);

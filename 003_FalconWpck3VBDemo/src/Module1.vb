@@ -145,10 +145,8 @@ Module Module1
         ' The form's Tag must hold the resource id of its caption.
         frm.Text = LoadResString(CShort(frm.Tag))
 
-        '    load custom font
-        objFont = frm.Font
-        objFont.Name = LoadResString(20) ' Translate font name
-        objFont.Size = CShort(LoadResString(21)) ' and size
+        '    load custom font: a Font is read-only, so one is made from the translated name and size
+        objFont = New System.Drawing.Font(LoadResString(20), CShort(LoadResString(21)))
 
         '    load captions and tooltips
         For Each ctrl In frm.Controls
@@ -211,7 +209,8 @@ Module Module1
     ''' </summary>
     Public Function ParseData(ByRef sData As String) As Object
         Dim iDegree As Integer
-        ' Indices 0 to 33: element 0 for the count, leaving room for 33 values.
+        ' Indices 0 to 33 at first: element 0 for the count, and the array grows when more values
+        ' come.
         Dim lbytes(33) As Integer
         Dim lCount As Integer
         Dim lLength As Integer
@@ -251,6 +250,7 @@ Module Module1
                 End If
 
                 iDegree = iDegree + 1
+                If iDegree > UBound(lbytes) Then ReDim Preserve lbytes(iDegree)
                 lbytes(iDegree) = iValue
 
                 lCount = lCount + lNumChars

@@ -49,13 +49,13 @@ Friend Class frmGroupdataRead
 		On Error GoTo ErrorHandler
 		Dim nPriorityIndex As Integer
 		Dim bFound As Boolean
+		Dim nRoutingCount As Integer
 
 		bFound = False
 		' Set before the checks, so a rejected entry leaves Tag as "Ok" while the form stays open.
 		Me.Tag = "Ok"
-		' Val reads only a leading number, so empty or non-numeric text counts as 0 and fractions
-		' like 3.5 pass.
-		If Val(RoutingCount.Text) > 7 Or Val(RoutingCount.Text) < 0 Then
+		' Only a whole number passes: empty, non-numeric or fractional text is rejected.
+		If Not Integer.TryParse(RoutingCount.Text, nRoutingCount) OrElse nRoutingCount > 7 Or nRoutingCount < 0 Then
 			MsgBox("Please enter an integer number for" & vbCrLf & "Routing count between 0 and 7!")
 			Exit Sub
 		Else

@@ -15,6 +15,7 @@ Partial Friend Class frmGroupdataWrite
 		Dim bFound As Boolean
 		Dim i As Short
 		Dim res As Object
+		Dim nRoutingCount As Integer
 		
 		bFound = False
 		
@@ -38,7 +39,7 @@ Partial Friend Class frmGroupdataWrite
 		End If
 		
 		' Check if valid values were entered in the text box.
-		If Val(RoutingCount.Text) <= 7 And Val(RoutingCount.Text) >= 1 Then
+		If Integer.TryParse(RoutingCount.Text, nRoutingCount) AndAlso nRoutingCount <= 7 And nRoutingCount >= 1 Then
 			
 			' Valid Routing Count.
 			' Find the corresponding enumarator from the keyboard text.

@@ -561,13 +561,14 @@ Friend Class frmMain
 
         SetsbStatus(IDS_OPENING_GROUP_DATA)
         ' Errors raised by Open2 go to openFailed, and errors from the rest of the handler go to
-        ' failed, which is restored right after. A DeviceOpenError other than ERR_NONE is only
-        ' reported; the connection is still assigned to GroupDataObj afterwards.
+        ' failed, which is restored right after. A DeviceOpenError other than ERR_NONE is
+        ' reported and ends the handler before the menus are enabled.
         On Error GoTo openFailed
         Dim OpenErrorCode As EIBA.Interop.Falcon.DeviceOpenError
         OpenErrorCode = myConn.Open2("{" & m_sGuid & "}", m_sConnectionParameter)
         If OpenErrorCode <> EIBA.Interop.Falcon.DeviceOpenError.ERR_NONE Then
             ShowError("Extended error opening GroupData connection (" & "DeviceOpenError" + DeviceOpenErrorText(OpenErrorCode) + ")!")
+            Exit Sub
         End If
 
         On Error GoTo failed
@@ -689,7 +690,7 @@ failed:
             ' byte.
             text = "ReadSync: "
             ' The address is logged as the text typed in the dialog, not reformatted. A non-array
-            ' result is appended with CStr, not Hex.
+            ' result is appended in Hex, as the array elements are.
             text = text & "GroupAddress = " & CStr(readAddress)
             text = text & ", RoutingCnt = " & RoutingCnt
             text = text & ", Priority = " + PriorityText(CShort(Priority))
@@ -700,7 +701,7 @@ failed:
                     text = text & " 0x" & Add0(Hex(DataArray(ctr)), 2)
                 Next ctr
             Else
-                text = text & " 0x" & CStr(DataArray)
+                text = text & " 0x" & Hex(DataArray)
             End If
 
             ' Save status message
@@ -796,12 +797,14 @@ failed:
 
             SetsbStatus(IDS_OPENING_MEMORY_ACCESS)
             ' From here on, errors go to L1. L1 drops both the connection and MemoryAccessObj, so
-            ' a failed open leaves MemoryAccessObj as Nothing.
+            ' a failed open leaves MemoryAccessObj as Nothing; an open error code ends the handler
+            ' before the menus are enabled.
             On Error GoTo L1
             OpenErrorCode = myConn.Open2("{" & m_sGuid & "}", m_sConnectionParameter)
             If OpenErrorCode <> EIBA.Interop.Falcon.DeviceOpenError.ERR_NONE Then
                 ShowError("Extended error opening memory access (" _
                     & "DeviceOpenError" + DeviceOpenErrorText(OpenErrorCode) + ")!")
+                Exit Sub
             End If
 
             SetMem(True)
@@ -957,6 +960,8 @@ failed:
             OpenErrorCode = myConn.Open2("{" & m_sGuid & "}", m_sConnectionParameter)
             If OpenErrorCode <> EIBA.Interop.Falcon.DeviceOpenError.ERR_NONE Then
                 AddText(CStr(DeviceOpenErrorText(OpenErrorCode)))
+                SetsbStatus(IDS_READY)
+                Exit Sub
             End If
 
 
@@ -1122,8 +1127,8 @@ L0:
         ' Create a new connection
         myConnMgr = New EIBA.Interop.Falcon.ClassCreator
 
-        ' The connection is created and opened before the filter dialog is shown. On Cancel it is
-        ' already open, and only the local myConn refers to it.
+        ' The connection is created and opened before the filter dialog is shown. A Cancel drops
+        ' it at the Else below.
         myConn = myConnMgr.CreateInstanceLic("Falcon.ConnectionObject.1", EIBA.Interop.Falcon.tagCLSCTX.CLSCTX_LOCAL_SERVER, "", "Demo")
         myConn.Mode = EIBA.Interop.Falcon.ConnectionMode.Active
 
@@ -1166,6 +1171,8 @@ L0:
 
             ' Save status message
             AddText(strMsg)
+        Else
+            myConn = Nothing
         End If
 
         SetsbStatus(IDS_READY)
@@ -1339,6 +1346,8 @@ L1:
             End If
             ' Save status message
             AddText(strMsg)
+        Else
+            myConn = Nothing
         End If
 
         SetsbStatus(IDS_READY)
@@ -1405,9 +1414,8 @@ L1:
                 Else
                     indiAddr = -1
                     domainAddr = -1
-                    ' indiAddr and domainAddr are Short, so a returned value above 32767 raises an
-                    ' overflow that is reported through L1. The -1 presets above are always
-                    ' overwritten or skipped by that error.
+                    ' The pair is a Short array, so an address above 0x7FFF arrives negative, fits
+                    ' indiAddr and domainAddr, and Hex prints its four digits, e.g. 0x8105.
                     indiAddr = Convert.ToInt32(complVal(0))
                     domainAddr = Convert.ToInt32(complVal(1))
 
@@ -1484,8 +1492,8 @@ L1:
         SetsbStatus(IDS_READY)
         Exit Sub
 
-' Errors before the write end the handler without a message box or log line.
 L0:
+        ShowError(Err.Description + " (returned 0x" + Hex(Err.Number) + ")!")
         Exit Sub
 L1:
         ShowError(IDS_DOMAIN_ADDRESS_WRITE_FAILED + " (returned 0x" + Hex(Err.Number) + ")!")
@@ -1514,6 +1522,8 @@ L1:
         'connection parameter string will be empty, if system registered EDI does not need this information
         If newFalconConnection.Parameters <> "" Then
             m_sConnectionParameter = newFalconConnection.Parameters
+        Else
+            m_sConnectionParameter = ""
         End If
 
         connectionEstablished = True

@@ -8,8 +8,8 @@ Partial Friend Class frmMemoryWrite
 	End Sub
 
 	Private Sub BtOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BtOK.Click
-        ' Any runtime error jumps to L0, which ends the handler without a message, leaving the
-        ' dialog shown and Tag as last set.
+        ' Any runtime error jumps to L0, which shows the error number in hex, leaving the dialog
+        ' shown and Tag as last set.
         On Error GoTo L0
 
         Dim val_Renamed As Integer
@@ -19,8 +19,9 @@ Partial Friend Class frmMemoryWrite
         dummyStr = Me.MemoryAddress.Text
 
         val_Renamed = GetVal(dummyStr)
-        ' An out-of-range address exits with no message and the dialog stays open.
+        ' An out-of-range or unreadable address is reported and the dialog stays open.
         If val_Renamed > 65535 Or val_Renamed < 0 Then
+            MsgBox("Please enter an address between 0..65535")
             Exit Sub
         Else
             'UPGRADE_WARNING: Couldn't resolve default property of object Str().
@@ -61,5 +62,6 @@ Partial Friend Class frmMemoryWrite
         Me.Close()
         Exit Sub
 L0:
+        MsgBox(Err.Description & " (returned 0x" & Hex(Err.Number) & ")!")
 	End Sub
 End Class

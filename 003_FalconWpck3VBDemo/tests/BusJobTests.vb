@@ -84,6 +84,12 @@ Public Class BusJobTests
                                                                                                            f.BtOK.PerformClick()
                                                                                                        End Sub))
         Assert.Equal("Memory Write successful" & vbCrLf, log)
+        log = Use(fMainForm.mnuMemoryAccessWrite, New UiScript().On(Of frmMemoryWrite)(Sub(f)
+                                                                                       f.MemoryAddress.Text = "0x200"
+                                                                                       f.Data.Text = String.Join(" ", Enumerable.Range(1, 40))
+                                                                                       f.BtOK.PerformClick()
+                                                                                   End Sub))
+        Assert.Equal("Memory Write successful" & vbCrLf, log)
         log = Use(fMainForm.mnuMemoryAccessRead, New UiScript().On(Of frmMemoryRead)(Sub(f)
                                                                                          f.MemoryAddress.Text = "255"
                                                                                          f.MACount.Text = "5"

@@ -13,7 +13,7 @@ Public Class DialogCheckTests
     <Fact>
     Public Sub GroupDataWriteRejectsRoutingCountEmptyDataAndUnconvertibleValues()
         Dim script As New UiScript()
-        For Each entry As String() In {New String() {"9", "1"}, New String() {"6", ""}, New String() {"6", "99999999999"}}
+        For Each entry As String() In {New String() {"9", "1"}, New String() {"3.5", "1"}, New String() {"6", ""}, New String() {"6", "99999999999"}}
             Dim routing As String = entry(0), data As String = entry(1)
             script.On(Of frmGroupdataWrite)(Sub(f)
                                                 f.RoutingCount.Text = routing
@@ -23,10 +23,22 @@ Public Class DialogCheckTests
         Next
         script.On(Of frmGroupdataWrite)(Sub(f) f.BtCancel.PerformClick())
         Assert.Equal({"Please enter an integer number for" & vbCrLf & "Routing count between 0 and 7!",
+                      "Please enter an integer number for" & vbCrLf & "Routing count between 0 and 7!",
                       "No data elements found!" & vbCrLf & "Please enter at least one value.",
                       "Error parsing data string = 99999999999",
                       "Error in data elements." & vbCrLf & "Data elements must be seperated by a space or a comma."},
                      Messages(fMainForm.mnuGroupDataWrite, script))
+    End Sub
+
+    <Fact>
+    Public Sub GroupDataReadRejectsAnEmptyRoutingCount()
+        Dim script As New UiScript()
+        script.On(Of frmGroupdataRead)(Sub(f)
+                                           f.RoutingCount.Text = ""
+                                           f.BtOK.PerformClick()
+                                       End Sub)
+        script.On(Of frmGroupdataRead)(Sub(f) f.BtCancel.PerformClick())
+        Assert.Equal({"Please enter an integer number for" & vbCrLf & "Routing count between 0 and 7!"}, Messages(fMainForm.mnuGroupDataRead, script))
     End Sub
 
     <Fact>
