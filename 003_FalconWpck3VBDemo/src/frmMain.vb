@@ -241,8 +241,6 @@ Friend Class frmMain
         Select Case eventArgs.button.Key
             Case "New"
                 mnuFileNew_Click(mnuFileNew, New System.EventArgs())
-            Case "New"
-                mnuFileNew_Click(mnuFileNew, New System.EventArgs())
             Case "Open"
                 mnuFileOpen_Click(mnuFileOpen, New System.EventArgs())
             Case "Save"
