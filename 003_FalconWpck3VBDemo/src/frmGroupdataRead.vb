@@ -76,7 +76,7 @@ Friend Class frmGroupdataRead
 
 ErrorHandler: 
 		Dim ret As Object
-		ret = MsgBox(Err.Description & " (returned 0x" & Hex(CInt(Str(Err.Number))) & ")!", MsgBoxStyle.Exclamation)
+		ret = MsgBox(Err.Description & " (returned 0x" & Hex(Err.Number) & ")!", MsgBoxStyle.Exclamation)
 		Exit Sub
 	End Sub
 

@@ -670,9 +670,7 @@ failed:
         If readFormObj.Tag = "Ok" Then
             readAddress = readFormObj.GroupAddress.Text
             RoutingCnt = GetVal(readFormObj.RoutingCount.Text)
-            ' Val(CStr(SelectedIndex)) yields the same index as a number. With nothing selected
-            ' the index is -1.
-            Priority = VB6.GetItemData(readFormObj.cboPriority, Val(CStr(readFormObj.cboPriority.SelectedIndex)))
+            Priority = VB6.GetItemData(readFormObj.cboPriority, readFormObj.cboPriority.SelectedIndex)
             SetsbStatus(IDS_READING_GROUP_DATA_SYNCHRON)
             ' Read the data
             DataArray = GroupDataObj.ReadSync(readAddress, Priority, RoutingCnt)
@@ -1012,17 +1010,14 @@ L0:
         Dim DataType As EIBA.Interop.Falcon.EibPropertyDataType
         Dim readFormObj As New frmPropertyRead 'Loads read dialog
         Dim text As String
-        Dim nDataType As String
 
         readFormObj.ShowDialog()
         ' User presses OK in the dialog box - attempt to
         ' retrieve the data, else the user pressed Cancel and
         ' we do nothing 
         If readFormObj.Tag = "Ok" Then
-            ' The data type is the ItemData of the selected combo entry, passed through GetVal
-            ' before being stored as EibPropertyDataType.
-            nDataType = VB6.GetItemData(readFormObj.cboDatatype, GetVal(CStr(readFormObj.cboDatatype.SelectedIndex)))
-            DataType = GetVal(nDataType)
+            ' The data type is the ItemData of the selected combo entry.
+            DataType = VB6.GetItemData(readFormObj.cboDatatype, readFormObj.cboDatatype.SelectedIndex)
 
             SetsbStatus(IDS_READING_PROPERTY)
             ' Read the data
@@ -1073,12 +1068,10 @@ failed:
         Dim objectId As Integer
         Dim text As String
         Dim propId As Integer
-        Dim nDataType As String
 
         push.ShowDialog()
         If push.Tag = "Ok" Then
-            nDataType = VB6.GetItemData(push.cboDatatype, GetVal(CStr(push.cboDatatype.SelectedIndex)))
-            DataType = GetVal(nDataType)
+            DataType = VB6.GetItemData(push.cboDatatype, push.cboDatatype.SelectedIndex)
             objectId = GetVal(push.ObjectId.Text)
             propId = GetVal(push.PropertyId.Text)
             Index = GetVal(push.Index.Text)

@@ -43,8 +43,7 @@ Partial Friend Class frmMemoryRead
         Exit Sub
 L0:
         'UPGRADE_WARNING: MsgBox has a new behavior.
-        'UPGRADE_WARNING: Couldn't resolve default property of object Err.Number.
-        MsgBox(Err.Description & " (returned 0x" & Hex(CInt(Str(Err.Number))) & ")!")
+        MsgBox(Err.Description & " (returned 0x" & Hex(Err.Number) & ")!")
 
     End Sub
 End Class
