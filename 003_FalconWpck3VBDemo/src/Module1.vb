@@ -263,7 +263,7 @@ Module Module1
         Exit Function
 
 ErrHandler:
-        sChar = MsgBox("Error parsing data string = " & sData, MsgBoxStyle.Exclamation)
+        MsgBox("Error parsing data string = " & sData, MsgBoxStyle.Exclamation)
         lbytes(0) = -1
         ParseData = CopyArray(lbytes)
     End Function

@@ -75,8 +75,7 @@ Friend Class frmGroupdataRead
 		Exit Sub
 
 ErrorHandler: 
-		Dim ret As Object
-		ret = MsgBox(Err.Description & " (returned 0x" & Hex(Err.Number) & ")!", MsgBoxStyle.Exclamation)
+		MsgBox(Err.Description & " (returned 0x" & Hex(Err.Number) & ")!", MsgBoxStyle.Exclamation)
 		Exit Sub
 	End Sub
 

@@ -64,7 +64,7 @@ Partial Friend Class frmGroupdataWrite
 		Exit Sub
 		
 ErrorHandler: 
-		res = MsgBox(Err.Description & " (returned 0x" & Hex(Val(Str(Err.Number))) & ")!", MsgBoxStyle.Exclamation)
+		MsgBox(Err.Description & " (returned 0x" & Hex(Val(Str(Err.Number))) & ")!", MsgBoxStyle.Exclamation)
 		Exit Sub
 		
 	End Sub

@@ -494,11 +494,10 @@ Friend Class frmMain
     ''' </summary>
     Private Sub ShowError(ByRef ErrString As String)
 
-        Dim retMsg As MsgBoxResult
         SetsbStatus(IDS_ERROR)
 
         AddText(ErrString)
-        retMsg = MsgBox(ErrString, MsgBoxStyle.Exclamation)
+        MsgBox(ErrString, MsgBoxStyle.Exclamation)
         SetsbStatus(IDS_READY)
     End Sub
 
