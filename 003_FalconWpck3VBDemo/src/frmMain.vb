@@ -721,36 +721,36 @@ failed:
 
         On Error GoTo failed
 
-        Dim push As New frmGroupdataWrite
+        Dim writeFormObj As New frmGroupdataWrite
         Dim groupAddress As Object, RoutingCnt As Short, pPrio As EIBA.Interop.Falcon.Priority, WriteError As EIBA.Interop.Falcon.DeviceWriteError
-        Dim push_LessThan7Bits As Boolean
+        Dim lessThan7Bits As Boolean
 
-        push.ShowDialog()
-        If push.Tag = "Ok" Then
+        writeFormObj.ShowDialog()
+        If writeFormObj.Tag = "Ok" Then
             ' User presses OK in the dialog box - attempt to
             ' write the data, else the user pressed Cancel and
             ' we do nothing 
-            groupAddress = push.GroupAddress.Text
+            groupAddress = writeFormObj.GroupAddress.Text
             ' Val stops at the first non-numeric character, so "6x" gives 6 and empty text gives
             ' 0. A result outside the Short range raises an error handled by failed.
-            RoutingCnt = Val(push.RoutingCount.Text)
+            RoutingCnt = Val(writeFormObj.RoutingCount.Text)
             ' Only Unchecked maps to False, so an indeterminate check box sends True.
-            If push.LessThan7Bits.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-                push_LessThan7Bits = False
+            If writeFormObj.LessThan7Bits.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+                lessThan7Bits = False
             Else
-                push_LessThan7Bits = True
+                lessThan7Bits = True
             End If
             ' Unlike the read handlers, the write priority comes from the combo box's Tag, which
             ' the dialog must set before returning.
-            pPrio = Val(push.cboPriority.Tag)
+            pPrio = Val(writeFormObj.cboPriority.Tag)
             SetsbStatus(IDS_WRITING_GROUP_DATA)
-            WriteError = GroupDataObj.Write(groupAddress, pPrio, RoutingCnt, push_LessThan7Bits, push.Data.Text)
+            WriteError = GroupDataObj.Write(groupAddress, pPrio, RoutingCnt, lessThan7Bits, writeFormObj.Data.Text)
             If WriteError <> EIBA.Interop.Falcon.DeviceWriteError.ERR_NONE Then
                 ShowError(IDS_EXTENDED_ERROR_WRITING_GROUP_DATA + DeviceWriteErrorText(WriteError))
             End If
         End If
 
-        push.Close()
+        writeFormObj.Close()
         SetsbStatus(IDS_READY)
         Exit Sub
 
@@ -1062,23 +1062,23 @@ failed:
 
         Dim DataType As EIBA.Interop.Falcon.EibPropertyDataType
         Dim Elements As Integer
-        Dim push As New frmPropertyWrite
+        Dim writeFormObj As New frmPropertyWrite
         Dim Index As Integer
         Dim objectId As Integer
         Dim text As String
         Dim propId As Integer
 
-        push.ShowDialog()
-        If push.Tag = "Ok" Then
-            DataType = VB6.GetItemData(push.cboDatatype, push.cboDatatype.SelectedIndex)
-            objectId = GetVal(push.ObjectId.Text)
-            propId = GetVal(push.PropertyId.Text)
-            Index = GetVal(push.Index.Text)
-            Elements = GetVal(push.Elements.Text)
+        writeFormObj.ShowDialog()
+        If writeFormObj.Tag = "Ok" Then
+            DataType = VB6.GetItemData(writeFormObj.cboDatatype, writeFormObj.cboDatatype.SelectedIndex)
+            objectId = GetVal(writeFormObj.ObjectId.Text)
+            propId = GetVal(writeFormObj.PropertyId.Text)
+            Index = GetVal(writeFormObj.Index.Text)
+            Elements = GetVal(writeFormObj.Elements.Text)
 
             SetsbStatus(IDS_WRITING_PROPERTY)
             ' Write the data
-            PropertyAccessObj.Write(objectId, propId, DataType, Index, Elements, push.Data.Text, False)
+            PropertyAccessObj.Write(objectId, propId, DataType, Index, Elements, writeFormObj.Data.Text, False)
 
             ' Format the written data
             text = "Property write: " _

@@ -15,13 +15,13 @@ Partial Friend Class frmMemoryRead
         ' Any runtime error jumps to L0, which shows the error number in hex and leaves the dialog
         ' open.
         On Error GoTo L0
-        Dim val_Renamed As Integer
+        Dim address As Integer
         Dim dummyStr As String 'Local variable used to pass a string
 
         dummyStr = Me.MemoryAddress.Text
 
-        val_Renamed = GetVal(dummyStr)
-        If val_Renamed < 0 Or val_Renamed > 65535 Then
+        address = GetVal(dummyStr)
+        If address < 0 Or address > 65535 Then
             'UPGRADE_WARNING: MsgBox has a new behavior.
             MsgBox("Please enter an address between 0..65535")
             Exit Sub

@@ -12,20 +12,20 @@ Partial Friend Class frmMemoryWrite
         ' shown and Tag as last set.
         On Error GoTo L0
 
-        Dim val_Renamed As Integer
+        Dim address As Integer
         Dim Values As Object
         Dim dummyStr As String 'Local variable used to pass a string
 
         dummyStr = Me.MemoryAddress.Text
 
-        val_Renamed = GetVal(dummyStr)
+        address = GetVal(dummyStr)
         ' An out-of-range or unreadable address is reported and the dialog stays open.
-        If val_Renamed > 65535 Or val_Renamed < 0 Then
+        If address > 65535 Or address < 0 Then
             MsgBox("Please enter an address between 0..65535")
             Exit Sub
         Else
             'UPGRADE_WARNING: Couldn't resolve default property of object Str().
-            Me.Tag = Str(val_Renamed)
+            Me.Tag = Str(address)
         End If
 
         'UPGRADE_WARNING: Couldn't resolve default property of object ParseData().
